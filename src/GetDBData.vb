@@ -1,0 +1,53 @@
+''' <summary>
+''' The readings database: an SQLite file that replaces the original's Access file. Each call opens
+''' it, and a missing file is made from Schema.sql with one user.
+''' </summary>
+Public Class GetDBData
+
+    ''' <summary>
+    ''' The PParasType of a reading: the kind of meter that took it.
+    ''' </summary>
+    Public Enum MeasureType
+        MP = 0 'multi-parameter meter
+        IRT = 1 'thermometer
+        BG = 3 'glucose meter
+    End Enum
+
+    Public Shared DBFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Teldalor.db")
+
+    Private Shared Function Open(ByVal sql As String, ByVal args() As Object) As SqliteCommand
+        Dim bNew As Boolean = Not IO.File.Exists(DBFile)
+        Dim conn As New SqliteConnection("Data Source=" & DBFile)
+        conn.Open()
+        If bNew Then
+            Using r As New IO.StreamReader(GetType(GetDBData).Assembly.GetManifestResourceStream("Teldalor.Schema.sql")), cmd As New SqliteCommand(r.ReadToEnd, conn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End If
+        Dim command As New SqliteCommand(sql, conn)
+        ' The values go in as @p0, @p1, ... in their order.
+        For i As Integer = 0 To args.Length - 1
+            command.Parameters.AddWithValue("@p" & i, args(i))
+        Next
+        Return command
+    End Function
+
+    Public Shared Function Query(ByVal sql As String, ByVal ParamArray args() As Object) As DataTable
+        Dim dt As New DataTable
+        Using cmd As SqliteCommand = Open(sql, args), da As New SqliteDataAdapter(cmd)
+            da.Fill(dt)
+            cmd.Connection.Close()
+        End Using
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' Runs an update and returns the number of rows it changed.
+    ''' </summary>
+    Public Shared Function Execute(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
+        Using cmd As SqliteCommand = Open(sql, args)
+            Execute = cmd.ExecuteNonQuery()
+            cmd.Connection.Close()
+        End Using
+    End Function
+End Class
