@@ -86,7 +86,7 @@ Public Class MainForm
             ds.Tables("MPDataResult").Rows.Add(rows.Rows(i)("MDate"), rows.Rows(i)("MTime"), getParasTypeName2(GetDBData.MeasureType.MP, 0), _
                 Math.Round(records(i).Value, 2), unit, rm.GetString(SlotNames(records(i).Slot)), rows.Rows(i)("MNote"))
         Next
-        ds.Tables("Images").Rows.Add(chartImage(records, 0, unit, Value_Convert(0, low), Value_Convert(0, high)))
+        ds.Tables("Images").Rows.Add(chartImage(records, 0, rm.GetString("MPShow_Glucose"), unit, Value_Convert(0, low), Value_Convert(0, high)))
         Dim f As New BG_ReportViewerForm(newReportTable(rm.GetString("MPShow_Glucose"), unit, Value_Convert(0, low), Value_Convert(0, high), records, _
             "TParameterType", "TValue1", "TValue2", "TGENACPC"), ds)
         f.LoadData()
@@ -106,7 +106,7 @@ Public Class MainForm
         For Each dr As DataRow In rows.Rows
             ds.Tables("IRTDataResult").Rows.Add(dr("MDate"), dr("MTime"), dr("MValue1"), dr("MNote"))
         Next
-        ds.Tables("Images_IRT").Rows.Add(chartImage(records, -1, "°C", low, high))
+        ds.Tables("Images_IRT").Rows.Add(chartImage(records, -1, rm.GetString("Thermo"), "°C", low, high))
         Dim f As New IRT_ReportViewerForm(newReportTable(rm.GetString("Thermo"), "°C", low, high, records, "TValue"), ds)
         f.LoadData()
         Return f
@@ -158,12 +158,13 @@ Public Class MainForm
     ''' <summary>
     ''' A report's picture: its readings by date as the chart control draws them, as PNG.
     ''' </summary>
-    Private Function chartImage(ByVal records As List(Of MPData), ByVal type As Integer, ByVal unit As String, ByVal low As Double, ByVal high As Double) As Byte()
+    Private Function chartImage(ByVal records As List(Of MPData), ByVal type As Integer, ByVal title As String, ByVal unit As String, ByVal low As Double, ByVal high As Double) As Byte()
         Using chart As New LinearTrend(sDateFormat, sTimeFormat, MSChart_color), bmp As New Bitmap(chart.Width, chart.Height), ms As New IO.MemoryStream
             chart.Para1DataList = records
             chart.setSeries({New Series_infomation_Linear With {.Name = rm.GetString("All"), .Slot = 99}})
             chart.setAxisTitle(rm.GetString("Date"), 0, 0, 0, 0, unit, 0, 0, 0, 0)
-            chart.setPara1TargetRange(low, high, rm.GetString("TargetRange"))
+            chart.setShowP1Para = title
+            chart.setPara1TargetRange(low, high, title & " " & rm.GetString("TargetRange"))
             If records.Count > 0 Then
                 chart.ExeQuery(type, records(0).MDateTime, records(records.Count - 1).MDateTime, MPUnitEnum.parameterNotStart, unit, True)
             Else

@@ -151,7 +151,7 @@ Public Module PublicFunction
         Dim list As New List(Of T)
         For Each drv As DataRowView In cb.Items
             Dim value As Integer = CInt(drv(1))
-            If (slot = 99 AndAlso value <> 99) OrElse value = slot Then
+            If value <> 99 AndAlso (slot = 99 OrElse value = slot) Then
                 list.Add(New T With {.Name = drv(0).ToString, .Slot = value})
             End If
         Next
