@@ -13,8 +13,14 @@ Public Class GetDBData
         BG = 3 'glucose meter
     End Enum
 
+    ''' <summary>
+    ''' The database file, beside the program.
+    ''' </summary>
     Public Shared DBFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Teldalor.db")
 
+    ''' <summary>
+    ''' The command on a newly opened connection, which its caller closes.
+    ''' </summary>
     Private Shared Function Open(ByVal sql As String, ByVal args() As Object) As SqliteCommand
         Dim bNew As Boolean = Not IO.File.Exists(DBFile)
         Dim conn As New SqliteConnection("Data Source=" & DBFile)
@@ -34,9 +40,8 @@ Public Class GetDBData
 
     Public Shared Function Query(ByVal sql As String, ByVal ParamArray args() As Object) As DataTable
         Dim dt As New DataTable
-        Using cmd As SqliteCommand = Open(sql, args), da As New SqliteDataAdapter(cmd)
+        Using cmd As SqliteCommand = Open(sql, args), conn As SqliteConnection = cmd.Connection, da As New SqliteDataAdapter(cmd)
             da.Fill(dt)
-            cmd.Connection.Close()
         End Using
         Return dt
     End Function
@@ -45,9 +50,8 @@ Public Class GetDBData
     ''' Runs an update and returns the number of rows it changed.
     ''' </summary>
     Public Shared Function Execute(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-        Using cmd As SqliteCommand = Open(sql, args)
-            Execute = cmd.ExecuteNonQuery()
-            cmd.Connection.Close()
+        Using cmd As SqliteCommand = Open(sql, args), conn As SqliteConnection = cmd.Connection
+            Return cmd.ExecuteNonQuery()
         End Using
     End Function
 End Class

@@ -128,8 +128,9 @@ Public MustInherit Class TrendChart
             Dim points As New PointPairList
             For Each rec As MPData In Para1DataList
                 If rec.ParaType = type AndAlso (series(i).Slot = 99 OrElse rec.Slot = series(i).Slot) AndAlso keep(rec) Then
-                    points.Add(XValue(rec), ConvertUnit(type, rec.Value, unit))
-                    values.Add(ConvertUnit(type, rec.Value, unit))
+                    Dim value As Double = ConvertUnit(type, rec.Value, unit)
+                    points.Add(XValue(rec), value)
+                    values.Add(value)
                 End If
             Next
             points.Sort()
