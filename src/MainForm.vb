@@ -75,8 +75,11 @@ Public Class MainForm
     ''' </summary>
     Friend Function newBGReport() As BG_ReportViewerForm
         Dim unit As String = getUserSetting_Unit_Name(0)
-        Dim low, high As Single
-        getTarget(low, high, 0)
+        Dim title As String = rm.GetString("MPShow_Glucose")
+        Dim storedLow, storedHigh As Single
+        getTarget(storedLow, storedHigh, 0)
+        Dim low As Double = Value_Convert(0, storedLow)
+        Dim high As Double = Value_Convert(0, storedHigh)
         Dim rows As DataTable = findData_MResult(" where UserNo = @p0 and PParasType in (@p1, @p2) and PParasSubType = @p3 and PMeterSlotType <> @p4 order by MDate, MTime", _
             dr_Now_UserProfile("UserNo"), CInt(GetDBData.MeasureType.MP), CInt(GetDBData.MeasureType.BG), DB_MP_Convert2_DLL(0), 3)
         Dim records As List(Of MPData) = New Record2CarolChart().setSource2MP(rows).retList
@@ -86,9 +89,8 @@ Public Class MainForm
             ds.Tables("MPDataResult").Rows.Add(rows.Rows(i)("MDate"), rows.Rows(i)("MTime"), getParasTypeName2(GetDBData.MeasureType.MP, 0), _
                 Math.Round(records(i).Value, 2), unit, rm.GetString(SlotNames(records(i).Slot)), rows.Rows(i)("MNote"))
         Next
-        ds.Tables("Images").Rows.Add(chartImage(records, 0, rm.GetString("MPShow_Glucose"), unit, Value_Convert(0, low), Value_Convert(0, high)))
-        Dim f As New BG_ReportViewerForm(newReportTable(rm.GetString("MPShow_Glucose"), unit, Value_Convert(0, low), Value_Convert(0, high), records, _
-            "TParameterType", "TValue1", "TValue2", "TGENACPC"), ds)
+        ds.Tables("Images").Rows.Add(chartImage(records, 0, title, unit, low, high))
+        Dim f As New BG_ReportViewerForm(newReportTable(title, unit, low, high, records, "TParameterType", "TValue1", "TValue2", "TGENACPC"), ds)
         f.LoadData()
         Return f
     End Function
