@@ -137,6 +137,8 @@ Public MustInherit Class TrendChart
             Dim curve As LineItem = pane.AddCurve(series(i).Name, points, colors(i Mod colors.Length), SymbolType.Circle)
             curve.Symbol.Fill = New Fill(colors(i Mod colors.Length))
             curve.Line.IsVisible = bLine
+            ' On the weekday's text axis too, each point stands at its own X value.
+            curve.IsOverrideOrdinal = True
         Next
         If bShowTarget AndAlso (targetLow <> 0 OrElse targetHigh <> 0) Then
             Dim low As Double = ConvertUnit(type, targetLow, unit)
@@ -144,6 +146,7 @@ Public MustInherit Class TrendChart
             Dim band As New BoxObj(0, high, 1, high - low, Color.Empty, Color.FromArgb(50, Color.LimeGreen))
             band.Location.CoordinateFrame = CoordType.XChartFractionYScale
             band.ZOrder = ZOrder.E_BehindCurves
+            band.IsClippedToChartRect = True
             pane.GraphObjList.Add(band)
             pane.AddCurve(targetName, New PointPairList, Color.LimeGreen, SymbolType.Square).Symbol.Fill = New Fill(Color.LimeGreen)
         End If
