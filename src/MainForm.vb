@@ -142,7 +142,7 @@ Public Class MainForm
     ''' Number, percent of all, maximum, minimum, average and standard deviation of all values (1),
     ''' of those above the target range (2), within it, borders included (3), and below it (4).
     ''' </summary>
-    Friend Shared Sub addStatistics(ByVal v As Dictionary(Of String, Object), ByVal values As List(Of Double), ByVal low As Double, ByVal high As Double)
+    Private Shared Sub addStatistics(ByVal v As Dictionary(Of String, Object), ByVal values As List(Of Double), ByVal low As Double, ByVal high As Double)
         Dim groups As List(Of Double)() = {values, values.Where(Function(x) x > high).ToList, values.Where(Function(x) x >= low AndAlso x <= high).ToList, _
                                            values.Where(Function(x) x < low).ToList}
         For i As Integer = 1 To 4

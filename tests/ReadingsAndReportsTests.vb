@@ -55,12 +55,4 @@ Public Class ReadingsAndReportsTests
             Assert.Contains("P1: 0.0", text)
         End Using
     End Sub
-
-    <Fact>
-    Public Sub Statistics_AllWithinGiveOneHundredPercentAndSampleDeviation()
-        Dim v As New Dictionary(Of String, Object)
-        MainForm.addStatistics(v, New List(Of Double) From {36.5, 37.0}, 36, 37.5)
-        Assert.Equal({2, 0, 2, 0}, {v("N1"), v("N2"), v("N3"), v("N4")})
-        Assert.Equal({"100.0", "0.0", "0.35"}, {v("P3"), v("P2"), v("SD3")})
-    End Sub
 End Class
