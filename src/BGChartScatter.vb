@@ -37,6 +37,10 @@ Public Class BGChartScatter
         bIsShowMessageBox = False
 
         Me.Focus()
+        ' The last query's chart is disposed, not only removed, so its handles are released.
+        For i As Integer = panel1.Controls.Count - 1 To 0 Step -1
+            panel1.Controls(i).Dispose()
+        Next
         panel1.Controls.Clear()
 
 

@@ -39,8 +39,10 @@ Public Class ChartScreenTests
     Public Sub Chart_AllTypesReadsEveryType_WeekdaysStartOnMonday()
         Using f As MainForm = NewMainForm(Readings())
             Query(f, 99, 0, 0)
-            Assert.Equal({0, 2}, FindControl(Of LinearTrend)(f).Para1DataList.Select(Function(r) r.ParaType))
+            Dim byDate As LinearTrend = FindControl(Of LinearTrend)(f)
+            Assert.Equal({0, 2}, byDate.Para1DataList.Select(Function(r) r.ParaType))
             Query(f, 0, 0, 2)
+            Assert.True(byDate.IsDisposed)
             Dim chart As LinearTrendByWeek = FindControl(Of LinearTrendByWeek)(f)
             Assert.Equal(Environment.NewLine & "Mon", chart.GraphPane.XAxis.Scale.TextLabels(0))
         End Using
