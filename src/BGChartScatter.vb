@@ -1,5 +1,4 @@
 Imports System.Data
-Imports System.Data.OleDb
 Imports PCLinkMSChart
 ''' <summary>
 ''' Shows the chosen readings of the current user as a chart by date, by time of day or by weekday,
@@ -69,8 +68,8 @@ Public Class BGChartScatter
         Dim SelSlot As Integer = System.Convert.ToInt32(BgDataCondition1.SlotComboBox1.ComboBox1.SelectedValue)
 
         Dim S As String
-        ' Only rows of this user with parameter type 3 or 0 are read.
-        S = " where UserNo = " + dr_Now_UserProfile("UserNo").ToString + " and (PParasType = 3 or PParasType = " & 0 & ")"
+        ' Only rows of this user from the glucose meters (BG or MP) are read.
+        S = " where UserNo = " + dr_Now_UserProfile("UserNo").ToString + " and (PParasType = " & GetDBData.MeasureType.BG & " or PParasType = " & GetDBData.MeasureType.MP & ")"
 
         If System.Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue) <> 99 Then
             S = S + " and PParasSubType = " & DB_MP_Convert2_DLL(System.Convert.ToInt16(BgDataCondition1.cb_MP_Type.SelectedValue))
@@ -169,13 +168,13 @@ Public Class BGChartScatter
                 ' Languages 9 and 21 get their own title offsets. All others share the default
                 ' ones also used by the other two chart types.
                 If My.Settings.SLang = 9 Then
-                    lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, -6, 3, 3, 3, sPara1 + " (" + unit_name + ")", 0, 0, 0, 0)
+                    lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, -6, 3, 3, 3, sPara1 + " (" + unit_name + ")", 0, 0, 0, 0)
 
                 Else
                     If My.Settings.SLang = 21 Then
-                        lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, -2, 5, 3, 3, sPara1 + " (" + unit_name + ")", 0, 0, -3, 3)
+                        lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, -2, 5, 3, 3, sPara1 + " (" + unit_name + ")", 0, 0, -3, 3)
                     Else
-                        lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, -2, 5, 0, 0, sPara1 + " (" + unit_name + ")", 0, 0, -3, 5)
+                        lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, -2, 5, 0, 0, sPara1 + " (" + unit_name + ")", 0, 0, -3, 5)
 
                     End If
                     
@@ -239,7 +238,7 @@ Public Class BGChartScatter
                 lineTrend.setSeries(series)
 
                 lineTrend.setHiLoName(New String() {MainForm.Default.rm.GetString("Meter_display_low"), MainForm.Default.rm.GetString("Meter_display_Hi")})
-                lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, -2, 5, 0, 0, sPara1 + " (" + unit_name + ")", 0, 0, -3, 5)
+                lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, -2, 5, 0, 0, sPara1 + " (" + unit_name + ")", 0, 0, -3, 5)
                 lineTrend.setShowP1Para = sPara1
                 lineTrend.TimeStyle = MPTimeTrendEnum.Date
                 lineTrend.setShowAverage = MainForm.Default.rm.GetString("RAVG")
@@ -305,10 +304,10 @@ Public Class BGChartScatter
                 ' Languages 11 and 9 use the same offsets that language 9 uses on the by-date
                 ' chart.
                 If My.Settings.SLang = 11 OrElse My.Settings.SLang = 9 Then
-                    lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, -6, 3, 3, 3, sPara1 + " (" + unit_name + ")", 0, 0, 0, 0)
+                    lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, -6, 3, 3, 3, sPara1 + " (" + unit_name + ")", 0, 0, 0, 0)
 
                 Else
-                    lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text.ToString, -2, 5, 0, 0, sPara1 + " (" + unit_name + ")", 0, 0, -3, 5)
+                    lineTrend.setAxisTitle(BgDataCondition1.ChartGroupComboBox1.ComboBox1.Text, -2, 5, 0, 0, sPara1 + " (" + unit_name + ")", 0, 0, -3, 5)
 
                 End If
 
