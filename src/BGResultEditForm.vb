@@ -50,24 +50,19 @@ Public Class BGResultEditForm
     Private Sub adjustForm()
         Dim graphicsPath As GraphicsPath = New GraphicsPath()
 
-
-        Dim arcW As Single = 0
-        Dim arcH As Single = 0
-
         Dim w As Single = Size.Width
         Dim h As Single = Size.Height
         Dim aw As Single = 20
         Dim ah As Single = 20
 
-        graphicsPath.AddArc(arcW, arcH, aw, ah, 180, 90)
-        graphicsPath.AddArc(w - aw, arcH, aw, ah, 270, 90)
+        graphicsPath.AddArc(0, 0, aw, ah, 180, 90)
+        graphicsPath.AddArc(w - aw, 0, aw, ah, 270, 90)
         graphicsPath.AddArc(w - aw, h - ah, aw, ah, 0, 90)
-        graphicsPath.AddArc(arcW, h - ah, aw, ah, 90, 90)
+        graphicsPath.AddArc(0, h - ah, aw, ah, 90, 90)
 
         graphicsPath.CloseAllFigures()
 
-        Dim path As Region = New Region(graphicsPath)
-        Me.Region = path
+        Me.Region = New Region(graphicsPath)
         graphicsPath.Dispose()
 
     End Sub
@@ -135,11 +130,9 @@ Public Class BGResultEditForm
         PB_Save.Image = My.Resources.Button_Save
     End Sub
     Private Sub PB_Save_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim b As Boolean = False
         ' Only the note is written. Its length is capped at 30 by the text box, and the form
         ' closes whether or not the update succeeded.
-        b = PublicFunction.UpdateMResult(AutoNo, TB_Note.Text)
-        If b Then
+        If PublicFunction.UpdateMResult(AutoNo, TB_Note.Text) Then
             MessageBox.Show(MainForm.Default.rm.GetString("SoftwareSet_SaveOK"), MainForm.APP_Title)
         Else
             MessageBox.Show(MainForm.Default.rm.GetString("SoftwareSet_SaveFail"), MainForm.APP_Title)
