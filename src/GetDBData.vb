@@ -1,5 +1,5 @@
 ''' <summary>
-''' The readings database: an SQLite file that replaces the original's Access file. Each call opens
+''' The readings database: an SQLite file in place of an Access file over OleDb. Each call opens
 ''' it, and a missing file is made from Schema.sql with one user.
 ''' </summary>
 Public Class GetDBData

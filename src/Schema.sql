@@ -1,4 +1,4 @@
--- The readings database (an SQLite file; it replaces the original's Access file), made when the
+-- The readings database (an SQLite file in place of an Access file), made when the
 -- file is missing. Values are stored in mg/dL (KET and Ketone in mmol/L, Weight in kg, HbA1c in %,
 -- the thermometer's in °C), and so are the target ranges.
 CREATE TABLE UserProfile (UserNo INTEGER PRIMARY KEY, UserID TEXT, UserName TEXT, Birthday TEXT, Sex TEXT, Height TEXT, Weight TEXT);
